@@ -345,6 +345,8 @@ Partial Public Class Haupt
     End Sub
 
     Private Sub VScrollBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VScrollBar1.ValueChanged
+        ' Mono raises ValueChanged from InitializeComponent, before Haupt_Load has made the rows.
+        If LED(1) Is Nothing Then Exit Sub
         uc_anzeigen()
     End Sub
 
