@@ -408,19 +408,19 @@ Partial Public Class Haupt
                 ' keeps every command at 14 characters: "K2_max:" + 3 digits + ":" + 3 spaces.
                 seriell_schreiben("K2_max:" & CStr(CB_Zaehler_max.SelectedIndex + 2).PadLeft(3) & ":" & "   ")
             End If
-            Zaehlerk2_max = CB_Zaehler_max.SelectedIndex + 1
+            Zaehlerk2_max = CB_Zaehler_max.SelectedIndex + 2
         End If
         If RB_K3.Checked Then
             If Not demo Then
                 seriell_schreiben("K3_max:" & CStr(CB_Zaehler_max.SelectedIndex + 2).PadLeft(3) & ":" & "   ")
             End If
-            Zaehlerk3_max = CB_Zaehler_max.SelectedIndex + 1
+            Zaehlerk3_max = CB_Zaehler_max.SelectedIndex + 2
         End If
         If RB_K4.Checked Then
             If Not demo Then
                 seriell_schreiben("K4_max:" & CStr(CB_Zaehler_max.SelectedIndex + 2).PadLeft(3) & ":" & "   ")
             End If
-            Zaehlerk4_max = CB_Zaehler_max.SelectedIndex + 1
+            Zaehlerk4_max = CB_Zaehler_max.SelectedIndex + 2
         End If
     End Sub
 

@@ -406,9 +406,9 @@ Partial Public Class Haupt
             UserControlsAusblenden()
             If CB_Synchron.Checked = True Then
                 Synchron = 1
-                ' The synchron interval comes from the combo box position: index 0 gives 1. With
-                ' no selection (-1) the result is 0.
-                Zaehlerk2_max = CB_Zaehler_max.SelectedIndex + 1
+                ' The synchron interval comes from the combo box position: index 0 gives 2, as the
+                ' device counts it. With no selection (-1) the result is 1.
+                Zaehlerk2_max = CB_Zaehler_max.SelectedIndex + 2
                 MsgBox("In dieser Betriebsart werden 'Zeit pro Schritt' und 'Anzahl Schritte' aller drei Anschlüsse auf die Werte von K2 eingestellt.", MsgBoxStyle.Exclamation, "Hinweis zu 'synchron'")
 
                 If demo = False Then

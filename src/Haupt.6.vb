@@ -66,15 +66,15 @@ Partial Public Class Haupt
                                 ' becomes "K2_sch:  5:   " and 129 becomes "K2_sch:129:   ".
                                 ' PadLeft does not cut, so values above 999 make the command
                                 ' longer.
-                                seriell_schreiben("K2_sch:" & CType(Max_schritte_k2, String).PadLeft(3) & ":   ")
+                                If Not demo Then seriell_schreiben("K2_sch:" & CType(Max_schritte_k2, String).PadLeft(3) & ":   ")
                             End If
                             If RB_K3.Checked Then
                                 Max_schritte_k3 = CType(Datensatz(1), Integer)
-                                seriell_schreiben("K3_sch:" & CType(Max_schritte_k3, String).PadLeft(3) & ":   ")
+                                If Not demo Then seriell_schreiben("K3_sch:" & CType(Max_schritte_k3, String).PadLeft(3) & ":   ")
                             End If
                             If RB_K4.Checked Then
                                 Max_schritte_k4 = CType(Datensatz(1), Integer)
-                                seriell_schreiben("K4_sch:" & CType(Max_schritte_k4, String).PadLeft(3) & ":   ")
+                                If Not demo Then seriell_schreiben("K4_sch:" & CType(Max_schritte_k4, String).PadLeft(3) & ":   ")
                             End If
 
                         End If
@@ -82,15 +82,15 @@ Partial Public Class Haupt
                             init = True
                             If RB_K2.Checked Then
                                 Zaehlerk2_max = CType(Datensatz(1), Integer)
-                                seriell_schreiben("K2_max:" & CType(Zaehlerk2_max, String).PadLeft(3) & ":   ")
+                                If Not demo Then seriell_schreiben("K2_max:" & CType(Zaehlerk2_max, String).PadLeft(3) & ":   ")
                             End If
                             If RB_K3.Checked Then
                                 Zaehlerk3_max = CType(Datensatz(1), Integer)
-                                seriell_schreiben("K3_max:" & CType(Zaehlerk3_max, String).PadLeft(3) & ":   ")
+                                If Not demo Then seriell_schreiben("K3_max:" & CType(Zaehlerk3_max, String).PadLeft(3) & ":   ")
                             End If
                             If RB_K4.Checked Then
                                 Zaehlerk4_max = CType(Datensatz(1), Integer)
-                                seriell_schreiben("K4_max:" & CType(Zaehlerk4_max, String).PadLeft(3) & ":   ")
+                                If Not demo Then seriell_schreiben("K4_max:" & CType(Zaehlerk4_max, String).PadLeft(3) & ":   ")
                             End If
                         End If
                         'jezt sind die Sonderwerte berücksichtigt, jetzt die eigentlichen Repräsentationswerte lesen
