@@ -136,7 +136,7 @@ Partial Public Class Haupt
             File.Close()
             ' The displays are only updated after the whole file has been read.
             UserControlsAnzeigen()  'jetzt noch die USerControls mit den neuen Daten belegen
-            BT_DatenSchreiben.Enabled = True
+            BT_DatenSchreiben.Enabled = Not demo
             MsgBox("Datei " & System.IO.Path.GetFileName(Dateiname) & " erfolgreich eingelesen", MsgBoxStyle.Information, "Datei vom PC lesen")
         Else
             MsgBox("Keine Datei ausgewählt!", MsgBoxStyle.Critical, "Datei auswählen")

@@ -384,7 +384,7 @@ Module Tests
         Gleich("7", Reihen(h)(1).LB_Wert.Text, "Reihe 1")
         Gleich(200, h.K2_wert(2), "K2_wert(2)")
         Gleich(40, h.Max_schritte_k2, "Schritte")
-        Pruefen(h.BT_DatenSchreiben.Enabled AndAlso Not h.SerialPort1.IsOpen, "Schreiben frei, nichts gesendet")
+        Pruefen(Not h.BT_DatenSchreiben.Enabled AndAlso Not h.SerialPort1.IsOpen, "im Demo nicht frei, nichts gesendet")
         Meldungen.Clear()
         h.CB_Synchron.Checked = True
         Antworten.Enqueue(Path.Combine(Ordner, "gut.led8"))
