@@ -351,6 +351,7 @@ Partial Public Class Haupt
     End Sub
 
     Private Sub BT_DatenSchreiben_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_DatenSchreiben.Click
+        Me.Enabled = False
         PB_Uebertragung.Image = My.Resources.Uebertragung1
         PB_Uebertragung.Visible = True
         Zeit = 0
@@ -366,8 +367,8 @@ Partial Public Class Haupt
                 seriell_schreiben("K2wert:" & CStr(z).PadLeft(3) & ":" & CStr(K2_wert(z)).PadLeft(3))
                 ' Waits 20 ms after each step so the controller can take one line before the next.
                 ' 128 steps take at least about 2.6 s per controller, or about 7.7 s for all three
-                ' in synchron mode. DoEvents keeps the form painting, and clicks on other controls
-                ' are handled during the wait as well.
+                ' in synchron mode. DoEvents keeps the form painting; the form is disabled, so no
+                ' click starts another transfer or command during the wait.
                 Do Until (DateTime.Now.Subtract(timerstart).TotalMilliseconds > 20)
                     System.Windows.Forms.Application.DoEvents()
                 Loop
@@ -394,6 +395,7 @@ Partial Public Class Haupt
         PB_Uebertragung.Visible = False
         Timer1.Enabled = False
         Daten_schreiben = False
+        Me.Enabled = True
         Aktiv_inaktiv()
     End Sub
 
@@ -670,43 +672,46 @@ Partial Public Class Haupt
                     ausgabedatei = New System.IO.FileStream(.FileName, IO.FileMode.Create)
                     schreiber = New System.IO.StreamWriter(ausgabedatei)
 
-                    ' File layout: "Schritte:n" and "Intervall:n" for the checked output, then 128
-                    ' lines "step:value". In synchron mode each line is "step:K2:K3:K4", for
-                    ' example "3:1:0:255".
-                    If RB_K2.Checked = True Then
-                        schreiber.WriteLine("Schritte:" & Max_schritte_k2)
-                        schreiber.WriteLine("Intervall:" & Zaehlerk2_max)
-                    End If
-
-                    If RB_K3.Checked = True Then
-                        schreiber.WriteLine("Schritte:" & Max_schritte_k3)
-                        schreiber.WriteLine("Intervall:" & Zaehlerk3_max)
-                    End If
-
-                    If RB_K4.Checked = True Then
-                        schreiber.WriteLine("Schritte:" & Max_schritte_k4)
-                        schreiber.WriteLine("Intervall:" & Zaehlerk4_max)
-                    End If
-
-                    ' All 128 steps are written, including those beyond the active step count.
-                    For n = 1 To 128
-                        If CB_Synchron.Checked = False Then
-                            If RB_K2.Checked = True Then
-                                schreiber.WriteLine(CStr(n) & ":" & K2_wert(n))
-                            End If
-                            If RB_K3.Checked = True Then
-                                schreiber.WriteLine(CStr(n) & ":" & K3_wert(n))
-                            End If
-                            If RB_K4.Checked = True Then
-                                schreiber.WriteLine(CStr(n) & ":" & K4_wert(n))
-                            End If
-                        Else
-                            schreiber.WriteLine(CStr(n) & ":" & K2_wert(n) & ":" & K3_wert(n) & ":" & K4_wert(n))
+                    Try
+                        ' File layout: "Schritte:n" and "Intervall:n" for the checked output, then 128
+                        ' lines "step:value". In synchron mode each line is "step:K2:K3:K4", for
+                        ' example "3:1:0:255".
+                        If RB_K2.Checked = True Then
+                            schreiber.WriteLine("Schritte:" & Max_schritte_k2)
+                            schreiber.WriteLine("Intervall:" & Zaehlerk2_max)
                         End If
-                    Next
 
-                    schreiber.Close()
-                    ausgabedatei.Close()
+                        If RB_K3.Checked = True Then
+                            schreiber.WriteLine("Schritte:" & Max_schritte_k3)
+                            schreiber.WriteLine("Intervall:" & Zaehlerk3_max)
+                        End If
+
+                        If RB_K4.Checked = True Then
+                            schreiber.WriteLine("Schritte:" & Max_schritte_k4)
+                            schreiber.WriteLine("Intervall:" & Zaehlerk4_max)
+                        End If
+
+                        ' All 128 steps are written, including those beyond the active step count.
+                        For n = 1 To 128
+                            If CB_Synchron.Checked = False Then
+                                If RB_K2.Checked = True Then
+                                    schreiber.WriteLine(CStr(n) & ":" & K2_wert(n))
+                                End If
+                                If RB_K3.Checked = True Then
+                                    schreiber.WriteLine(CStr(n) & ":" & K3_wert(n))
+                                End If
+                                If RB_K4.Checked = True Then
+                                    schreiber.WriteLine(CStr(n) & ":" & K4_wert(n))
+                                End If
+                            Else
+                                schreiber.WriteLine(CStr(n) & ":" & K2_wert(n) & ":" & K3_wert(n) & ":" & K4_wert(n))
+                            End If
+                        Next
+
+                    Finally
+                        schreiber.Close()
+                        ausgabedatei.Close()
+                    End Try
                 End If
             End With
         Catch

@@ -42,7 +42,7 @@ Partial Public Class Haupt
                 Exit Sub
             End If
 
-            File = New FileStream(Dateiname, FileMode.Open)
+            File = New FileStream(Dateiname, FileMode.Open, FileAccess.Read)
             Stream = New StreamReader(File)
 
             Do While Not Stream.EndOfStream
@@ -226,7 +226,8 @@ Partial Public Class Haupt
             Timer1.Enabled = True
 
             ' The 20 ms wait keeps a gap between commands. DoEvents keeps the window and the
-            ' transfer animation running, and it also handles clicks made during the wait.
+            ' transfer animation running; the form is disabled, so no click starts another command.
+            Me.Enabled = False
             For value = 1 To 128
                 aktuell = System.DateTime.Now
                 ' Example: LED 5 with value 200 gives "K2wert:  5:200", also 14 characters.

@@ -371,14 +371,14 @@ Partial Public Class Haupt
         ' Format is "K:<channel>:<step>:<value>", e.g. "K:3:5:200" stores 200 in K3_wert(5).
         ' Channel numbers other than 2, 3 and 4 are ignored.
         If IFDATEN.StartsWith("K:") Then
-            testarray = IFDATEN.Split(":")
-            Verbinder = testarray(0)
-            Nummer_verbinder = Val(testarray(1))
-            Schritt = Val(testarray(2))
-            Wert = Val(testarray(3))
-            ' Only the array store is guarded. A step outside 0 to 128 is reported instead of
-            ' stopping the line handling.
+            ' A line with fewer than four fields, or a step outside 0 to 128, is reported instead
+            ' of stopping the line handling.
             Try
+                testarray = IFDATEN.Split(":")
+                Verbinder = testarray(0)
+                Nummer_verbinder = Val(testarray(1))
+                Schritt = Val(testarray(2))
+                Wert = Val(testarray(3))
                 If Nummer_verbinder = 2 Then
                     K2_wert(Schritt) = Wert
                 End If

@@ -118,6 +118,16 @@ Module Hilfen
         GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Clicks the button as a user does once the time has passed, e.g. while a transfer still waits.</summary>
+    Sub SpaeterKlicken(Knopf As Button, Millisekunden As Integer)
+        Dim Wecker As New Timer With {.Interval = Millisekunden}
+        AddHandler Wecker.Tick, Sub()
+                                    Wecker.Stop()
+                                    Knopf.PerformClick()
+                                End Sub
+        Wecker.Start()
+    End Sub
+
     Function Reihen(h As Haupt) As UC_LED8()
         Return CType(Feld(h, "LED"), UC_LED8())
     End Function

@@ -12,6 +12,7 @@ Module Tests
         If Argumente.Length > 0 AndAlso Argumente(0) = "werkseinstellung" Then
             Dim h = Verbinden()
             Antworten.Enqueue("OK")
+            SpaeterKlicken(h.BT_Port, 2000)
             h.BT_Werkseinstellung.PerformClick()
             Return 1
         End If
@@ -114,6 +115,12 @@ Module Tests
             Pruefen(Reihen(h)(5).Visible AndAlso Not h.PB_Uebertragung.Visible, "Reihen sichtbar, Übertragungsbild fort")
             Pruefen(h.TB_kommunikation.Text.Contains("K:4:128:128" & vbCrLf & "Ende" & vbCrLf & "Fertig"), "Kommunikation vollständig")
             Gleich(0, Meldungen.Count, "Meldungen")
+        End Using
+        Beenden()
+        Using g As New Geraet("sh " & Path.Combine(Basis, "tests", "kurze_zeile.sh"))
+            Dim h = Verbinden()
+            Gleich("K:2:5 konnte nicht interpretiert werden!", String.Join("|", Meldungen), "Meldungen zur kurzen Zeile")
+            Pruefen(h.TB_kommunikation.Text.EndsWith("Ende" & vbCrLf & "Fertig" & vbCrLf) AndAlso h.RB_K2.Checked, "Übertragung nach der kurzen Zeile zu Ende")
         End Using
     End Sub
 
@@ -232,8 +239,10 @@ Module Tests
             Dim h = Verbinden()
             Klicken(Reihen(h)(3).PB1)
             Pruefen(h.BT_DatenSchreiben.Enabled, "Knopf frei nach Änderung")
+            SpaeterKlicken(h.BT_DatenSchreiben, 500)
             h.BT_DatenSchreiben.PerformClick()
             Gesendet(g, "K2wert:128:128")
+            Gleich(1, Split(g.Gelesen(), "K2wert:  3:").Length - 1, "Schritt 3 nur einmal gesendet")
             h.BT_Port.PerformClick()
             h.BT_Port.PerformClick()
             Warten(300)
@@ -379,8 +388,12 @@ Module Tests
         Next
         Gleich("Die angegebene Datei kann nicht verwendet werden|Im nicht-synchronen Modus können nur Dateien mit der Endung 'led8' eingelesen werden|Dies ist leider keine gültige Datei für den nicht-synchronen Modus!", String.Join("|", Meldungen), "Meldungen")
         Gleich("5:129:129", h.K2_wert(1) & ":" & h.K2_wert(2) & ":" & h.K2_wert(3), "nur die Zeilen vor dem Fehler")
-        Antworten.Enqueue(Path.Combine(Ordner, "gut.led8"))
-        h.BT_PC_Lesen.PerformClick()
+        ' Write-protected, and open for reading elsewhere.
+        File.SetAttributes(Path.Combine(Ordner, "gut.led8"), FileAttributes.ReadOnly)
+        Using Anderswo As New FileStream(Path.Combine(Ordner, "gut.led8"), FileMode.Open, FileAccess.Read, FileShare.Read)
+            Antworten.Enqueue(Path.Combine(Ordner, "gut.led8"))
+            h.BT_PC_Lesen.PerformClick()
+        End Using
         Gleich("7", Reihen(h)(1).LB_Wert.Text, "Reihe 1")
         Gleich(200, h.K2_wert(2), "K2_wert(2)")
         Gleich(40, h.Max_schritte_k2, "Schritte")
