@@ -456,7 +456,7 @@ Partial Class Haupt
     Private Schritt As Integer
     Private Synchron As Integer
     Private Zeit As Integer
-    Private b As Integer
+    Private Bildnummer As Integer
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
     Private components As System.ComponentModel.IContainer
     Friend WithEvents SerialPort1 As System.IO.Ports.SerialPort

@@ -326,7 +326,7 @@ Partial Public Class Haupt
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        b += 1
+        Bildnummer += 1
         Zeit += 1
         ' More than 100 ticks without being stopped counts as a failed transfer, and the form
         ' closes.
@@ -338,9 +338,9 @@ Partial Public Class Haupt
             MsgBox("Die Datenübertragung vom Lichtcomputer ist abgebrochen!" & vbNewLine & "Bitte alle Verbindungen überprüfen und das Programm neustarten.", MsgBoxStyle.Critical, "Fehler")
             Me.Close()
         End If
-        ' b runs 1..4 to pick the animation frame, and 5 wraps back to 1.
-        If b = 5 Then b = 1
-        Select Case b
+        ' Bildnummer runs 1..4 to pick the animation frame, and 5 wraps back to 1.
+        If Bildnummer = 5 Then Bildnummer = 1
+        Select Case Bildnummer
             Case 1
                 PB_Uebertragung.Image = My.Resources.Uebertragung1
             Case 2

@@ -8,8 +8,8 @@ Partial Public Class Haupt
     Private Sub BT_PC_Lesen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_PC_Lesen.Click
         Dim Dateiname As String
         Dim Datensatz() As String
-        Dim File As FileStream
-        Dim Stream As StreamReader
+        Dim eingabedatei As FileStream
+        Dim leser As StreamReader
         Dim dlg As New OpenFileDialog
 
 
@@ -42,14 +42,14 @@ Partial Public Class Haupt
                 Exit Sub
             End If
 
-            File = New FileStream(Dateiname, FileMode.Open, FileAccess.Read)
-            Stream = New StreamReader(File)
+            eingabedatei = New FileStream(Dateiname, FileMode.Open, FileAccess.Read)
+            leser = New StreamReader(eingabedatei)
 
-            Do While Not Stream.EndOfStream
+            Do While Not leser.EndOfStream
                 ' Each line is split at ':'. Settings lines look like "Schritte:n" or
                 ' "Intervall:n", non-synchronous LED lines like "nr:value", and synchronous LED
                 ' lines like "nr:K2:K3:K4".
-                Datensatz = Stream.ReadLine.Split(CType(":", Char))
+                Datensatz = leser.ReadLine.Split(CType(":", Char))
                 ' Any exception on a line, such as a text that does not convert to Integer or a
                 ' missing field, skips only that line and reading goes on with the next one.
                 Try
@@ -101,7 +101,7 @@ Partial Public Class Haupt
                             ' and the write button is not enabled.
                             If Datensatz.Length <> 2 Then
                                 MsgBox("Dies ist leider keine gültige Datei für den nicht-synchronen Modus!", MsgBoxStyle.OkOnly)
-                                File.Close()
+                                eingabedatei.Close()
                                 Exit Sub
                             End If
                             ' Only the channel whose radio button is checked gets the value. If
@@ -120,7 +120,7 @@ Partial Public Class Haupt
                             ' LED number.
                             If Datensatz.Length <> 4 Then
                                 MsgBox("Dies ist leider keine gültige Datei für den synchronen Modus!", MsgBoxStyle.OkOnly)
-                                File.Close()
+                                eingabedatei.Close()
                                 Exit Sub
                             End If
                             'Read Data Stream
@@ -133,7 +133,7 @@ Partial Public Class Haupt
                 End Try
 
             Loop
-            File.Close()
+            eingabedatei.Close()
             ' The displays are only updated after the whole file has been read.
             UserControlsAnzeigen()  'jetzt noch die USerControls mit den neuen Daten belegen
             BT_DatenSchreiben.Enabled = Not demo
@@ -213,7 +213,7 @@ Partial Public Class Haupt
     ''' apart. That is at least 3 x 128 x 20 + 11 x 50 = 8230 ms. Afterwards the program ends.
     ''' </summary>
     Private Sub BT_Werkseinstellung_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BT_Werkseinstellung.Click
-        Dim value As Integer
+        Dim z As Integer
         Dim aktuell As New DateTime
 
         Dim Antwort As MsgBoxResult
@@ -228,28 +228,28 @@ Partial Public Class Haupt
             ' The 20 ms wait keeps a gap between commands. DoEvents keeps the window and the
             ' transfer animation running; the form is disabled, so no click starts another command.
             Me.Enabled = False
-            For value = 1 To 128
+            For z = 1 To 128
                 aktuell = System.DateTime.Now
                 ' Example: LED 5 with value 200 gives "K2wert:  5:200", also 14 characters.
-                seriell_schreiben("K2wert:" & CType(value, String).PadLeft(3) & ":" & CType(K2_wert(value), String).PadLeft(3))
+                seriell_schreiben("K2wert:" & CType(z, String).PadLeft(3) & ":" & CType(K2_wert(z), String).PadLeft(3))
                 Do Until System.DateTime.Now.Subtract(aktuell).TotalMilliseconds > 20
                     Application.DoEvents()
                 Loop
-            Next value
-            For value = 1 To 128
+            Next z
+            For z = 1 To 128
                 aktuell = System.DateTime.Now
-                seriell_schreiben("K3wert:" & CType(value, String).PadLeft(3) & ":" & CType(K3_wert(value), String).PadLeft(3))
+                seriell_schreiben("K3wert:" & CType(z, String).PadLeft(3) & ":" & CType(K3_wert(z), String).PadLeft(3))
                 Do Until System.DateTime.Now.Subtract(aktuell).TotalMilliseconds > 20
                     Application.DoEvents()
                 Loop
-            Next value
-            For value = 1 To 128
+            Next z
+            For z = 1 To 128
                 aktuell = System.DateTime.Now
-                seriell_schreiben("K4wert:" & CType(value, String).PadLeft(3) & ":" & CType(K4_wert(value), String).PadLeft(3))
+                seriell_schreiben("K4wert:" & CType(z, String).PadLeft(3) & ":" & CType(K4_wert(z), String).PadLeft(3))
                 Do Until System.DateTime.Now.Subtract(aktuell).TotalMilliseconds > 20
                     Application.DoEvents()
                 Loop
-            Next value
+            Next z
 
             init = True
             aktuell = System.DateTime.Now
