@@ -107,7 +107,7 @@ Public Class FRM_Test
         ' Sent once when the window opens, before any output value. It is written straight to the
         ' port with its own carriage return and does not go through seriell_schreiben. Without the
         ' carriage return it is 14 characters, the same as the other messages.
-        Haupt.SerialPort1.Write("Modus:1       " & Chr(13))
+        Haupt.SerialPort1.Write("Modus:1       " & vbCr)
         ' Waits at least 20 ms before an output message can follow. DoEvents keeps the window
         ' painting and handling input during the wait, so clicks made in this time are processed
         ' inside the loop.

@@ -275,7 +275,7 @@ Partial Public Class Haupt
     End Sub
 
     Private Sub uc_anzeigen()
-        Dim Obergrenze, Pos_y, AnzeigeZeile As Integer
+        Dim Obergrenze, AnzeigeZeile As Integer
         LB_Schritt.Visible = True
         LB_Anschluss.Visible = True
         LB_Alle.Visible = True
@@ -309,8 +309,7 @@ Partial Public Class Haupt
                 ElseIf AnzeigeZeile <= 16 Then                  ' Max 16 UC darstellen
                     ' Rows are 24 pixels apart, starting at y 82 (58 + 1 * 24), which lines up
                     ' with the scroll bar top. The 16th row sits at y 442.
-                    Pos_y = 58 + (AnzeigeZeile * 24)
-                    Position.Y = Pos_y
+                    Position.Y = 58 + (AnzeigeZeile * 24)
                     LED(Zeile).Location = Position
                     LED(Zeile).Visible = True
                     AnzeigeZeile = AnzeigeZeile + 1
@@ -332,8 +331,7 @@ Partial Public Class Haupt
                 If Zeile < VScrollBar1.Value Then
                     LED24(Zeile).Visible = False
                 ElseIf AnzeigeZeile <= 16 Then                  ' Max 16 UC darstellen
-                    Pos_y = 58 + (AnzeigeZeile * 24)
-                    Position.Y = Pos_y
+                    Position.Y = 58 + (AnzeigeZeile * 24)
                     LED24(Zeile).Location = Position
                     LED24(Zeile).Visible = True
                     AnzeigeZeile = AnzeigeZeile + 1
@@ -664,7 +662,6 @@ Partial Public Class Haupt
                     My.Settings.ArbeitsVerzeichnis = ArbeitsVerzeichnis         'in den Settings hinterlegen
                     My.Settings.Save()
 
-                    Dim dateiname = IO.Path.GetFileName(.FileName)
                     Dim ausgabedatei As System.IO.FileStream
                     Dim schreiber As System.IO.StreamWriter
 

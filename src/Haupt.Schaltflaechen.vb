@@ -49,7 +49,7 @@ Partial Public Class Haupt
                 ' Each line is split at ':'. Settings lines look like "Schritte:n" or
                 ' "Intervall:n", non-synchronous LED lines like "nr:value", and synchronous LED
                 ' lines like "nr:K2:K3:K4".
-                Datensatz = leser.ReadLine.Split(CType(":", Char))
+                Datensatz = leser.ReadLine.Split(":"c)
                 ' Any exception on a line, such as a text that does not convert to Integer or a
                 ' missing field, skips only that line and reading goes on with the next one.
                 Try
