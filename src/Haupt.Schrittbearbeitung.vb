@@ -34,7 +34,7 @@ Partial Public Class Haupt
                 ' for saving and Aktiv_inaktiv is not called.
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 ' Only one step can match the sender, so the scan stops here.
                 Exit For
             End If
@@ -130,7 +130,7 @@ Partial Public Class Haupt
                 End If
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 Exit For
             End If
         Next Index
@@ -275,7 +275,7 @@ Partial Public Class Haupt
                 End If
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 Exit For
             End If
         Next Index
@@ -306,7 +306,7 @@ Partial Public Class Haupt
                 End If
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 Exit For
             End If
         Next
@@ -350,7 +350,7 @@ Partial Public Class Haupt
                 K4_wert(index) = CInt(Me.LED24(index).LB_Wert3.Text)
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 Exit For
             End If
         Next
@@ -380,7 +380,7 @@ Partial Public Class Haupt
                 End If
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 Exit For
             End If
         Next
@@ -426,7 +426,7 @@ Partial Public Class Haupt
                 K4_wert(index) = CInt(Me.LED24(index).LB_Wert3.Text)
                 If demo = True Then Exit For
                 Daten_schreiben = True
-                Call Aktiv_inaktiv()
+                Aktiv_inaktiv()
                 Exit For
             End If
         Next
