@@ -28,6 +28,7 @@ Partial Public Class Haupt
             RB_PC.Checked = False
 
             Antwort = False
+            Modus = 0
             DatenEingelesen = False
             Antwort_Ende = False
             PB_Uebertragung.Visible = False

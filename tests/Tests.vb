@@ -141,6 +141,7 @@ Module Tests
             Gleich("Version unbekannt", h.Label1.Text, "Label1")
             Gleich(0, h.CB_Modus.Items.Count + h.CB_Zaehler_max.Items.Count + h.CB_Max_Schritte.Items.Count, "Listen leer")
             Pruefen(Not Reihen(h)(1).Visible, "Reihen verborgen")
+            Pruefen(Not h.CB_Invertiert.Enabled AndAlso Not h.BT_Werkseinstellung.Enabled, "Invertiert und Werkseinstellung gesperrt")
         End Using
     End Sub
 
