@@ -76,6 +76,7 @@ Partial Public Class Haupt
                                 Max_schritte_k4 = CType(Datensatz(1), Integer)
                                 If Not demo Then seriell_schreiben("K4_sch:" & CType(Max_schritte_k4, String).PadLeft(3) & ":   ")
                             End If
+                            CB_Max_Schritte.SelectedIndex = CType(Datensatz(1), Integer) - 17
 
                         End If
                         If Datensatz(0) = "Intervall" AndAlso Not CB_Synchron.Checked Then
@@ -92,6 +93,7 @@ Partial Public Class Haupt
                                 Zaehlerk4_max = CType(Datensatz(1), Integer)
                                 If Not demo Then seriell_schreiben("K4_max:" & CType(Zaehlerk4_max, String).PadLeft(3) & ":   ")
                             End If
+                            CB_Zaehler_max.SelectedIndex = CType(Datensatz(1), Integer) - 2
                         End If
                         'jezt sind die Sonderwerte berücksichtigt, jetzt die eigentlichen Repräsentationswerte lesen
                     ElseIf CType(Datensatz(0), Integer) > 0 And CType(Datensatz(0), Integer) < 129 Then  'in Datensatz(0) steht die LED-Nummer
@@ -136,6 +138,7 @@ Partial Public Class Haupt
             eingabedatei.Close()
             ' The displays are only updated after the whole file has been read.
             UserControlsAnzeigen()  'jetzt noch die USerControls mit den neuen Daten belegen
+            init = False
             BT_DatenSchreiben.Enabled = Not demo
             MsgBox("Datei " & System.IO.Path.GetFileName(Dateiname) & " erfolgreich eingelesen", MsgBoxStyle.Information, "Datei vom PC lesen")
         Else

@@ -398,9 +398,11 @@ Module Tests
         Gleich("7", Reihen(h)(1).LB_Wert.Text, "Reihe 1")
         Gleich(200, h.K2_wert(2), "K2_wert(2)")
         Gleich(40, h.Max_schritte_k2, "Schritte")
+        Gleich("23:10", h.CB_Max_Schritte.SelectedIndex & ":" & h.CB_Zaehler_max.SelectedIndex, "Anzahl Schritte und Zeit pro Schritt aus der Datei")
         Pruefen(Not h.BT_DatenSchreiben.Enabled AndAlso Not h.SerialPort1.IsOpen, "im Demo nicht frei, nichts gesendet")
         Meldungen.Clear()
         h.CB_Synchron.Checked = True
+        Pruefen(Meldungen.Exists(Function(m) m.StartsWith("In dieser Betriebsart")) AndAlso Reihen24(h)(1).Visible, "Synchron wirkt nach dem Lesen")
         Antworten.Enqueue(Path.Combine(Ordner, "gut.led8"))
         h.BT_PC_Lesen.PerformClick()
         Pruefen(Meldungen.Contains("Im synchronen Modus können nur Dateien mit der Endung 'led24' eingelesen werden"), String.Join("|", Meldungen))
