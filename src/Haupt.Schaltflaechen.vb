@@ -104,6 +104,7 @@ Partial Public Class Haupt
                             If Datensatz.Length <> 2 Then
                                 MsgBox("Dies ist leider keine gültige Datei für den nicht-synchronen Modus!", MsgBoxStyle.OkOnly)
                                 eingabedatei.Close()
+                                init = False
                                 Exit Sub
                             End If
                             ' Only the channel whose radio button is checked gets the value. If
@@ -123,6 +124,7 @@ Partial Public Class Haupt
                             If Datensatz.Length <> 4 Then
                                 MsgBox("Dies ist leider keine gültige Datei für den synchronen Modus!", MsgBoxStyle.OkOnly)
                                 eingabedatei.Close()
+                                init = False
                                 Exit Sub
                             End If
                             'Read Data Stream

@@ -380,7 +380,7 @@ Module Tests
         File.WriteAllText(Path.Combine(Ordner, "gut.led8"), "Schritte:40" & vbLf & "Intervall:12" & vbLf & "1:7" & vbLf & "2:200" & vbLf)
         File.WriteAllText(Path.Combine(Ordner, "falsch.txt"), "1:7")
         File.WriteAllText(Path.Combine(Ordner, "drei.led24"), "1:1:2:3")
-        File.WriteAllText(Path.Combine(Ordner, "kaputt.led8"), "1:5" & vbLf & "2:1:2" & vbLf & "3:9")
+        File.WriteAllText(Path.Combine(Ordner, "kaputt.led8"), "Schritte:30" & vbLf & "1:5" & vbLf & "2:1:2" & vbLf & "3:9")
         Dim h = Demo()
         Meldungen.Clear()
         For Each Datei In {"falsch.txt", "drei.led24", "kaputt.led8"}
@@ -388,7 +388,9 @@ Module Tests
             h.BT_PC_Lesen.PerformClick()
         Next
         Gleich("Die angegebene Datei kann nicht verwendet werden|Im nicht-synchronen Modus können nur Dateien mit der Endung 'led8' eingelesen werden|Dies ist leider keine gültige Datei für den nicht-synchronen Modus!", String.Join("|", Meldungen), "Meldungen")
-        Gleich("5:129:129", h.K2_wert(1) & ":" & h.K2_wert(2) & ":" & h.K2_wert(3), "nur die Zeilen vor dem Fehler")
+        Gleich("5:129:129:30", h.K2_wert(1) & ":" & h.K2_wert(2) & ":" & h.K2_wert(3) & ":" & h.Max_schritte_k2, "nur die Zeilen vor dem Fehler")
+        h.CB_Zaehler_max.SelectedIndex = 0
+        Gleich(2, h.Zaehlerk2_max, "Zeit pro Schritt wirkt nach der abgelehnten Datei")
         ' Write-protected, and open for reading elsewhere.
         File.SetAttributes(Path.Combine(Ordner, "gut.led8"), FileAttributes.ReadOnly)
         Using Anderswo As New FileStream(Path.Combine(Ordner, "gut.led8"), FileMode.Open, FileAccess.Read, FileShare.Read)
